@@ -255,9 +255,9 @@ namespace S5LanLnk
         //uint
         public unsafe int Wr(char DataArea, uint DBNo, uint Start, uint Value)
         {
-            // A single uint is written as two words (count 2). The uint[] overload below instead
-            // uses the double-word call with Cnt unchanged.
-            return S5LanWrW(m_Ref, DataArea, DBNo, Start, 2, &Value);
+            // A single uint is written as one double word, as the uint[] overload below and
+            // Rd(ref uint) do.
+            return S5LanWrDW(m_Ref, DataArea, DBNo, Start, 1, &Value);
         }
         [DllImport("s5lanlnk.dll")]
         private extern static int S5LanWrW(int Ref, uint Typ, uint DBNr, uint Ab, uint Anz, [MarshalAs(UnmanagedType.LPArray)] uint[] Buf);
@@ -275,9 +275,9 @@ namespace S5LanLnk
         private extern static unsafe int S5LanWrDW(int Ref, uint Typ, uint DBNr, uint Ab, uint Anz, void* Buf);
         public unsafe int Wr(char DataArea, uint DBNo, uint Start, int Value)
         {
-            // A single int is written as one double word, while the int[] overload writes two
-            // words per element.
-            return S5LanWrDW(m_Ref, DataArea, DBNo, Start, 1, &Value);
+            // A single int is written as two words, as the int[] overload below and Rd(ref int)
+            // do.
+            return S5LanWrW(m_Ref, DataArea, DBNo, Start, 2, &Value);
         }
         [DllImport("s5lanlnk.dll")]
         private extern static int S5LanWrW(int Ref, uint Typ, uint DBNr, uint Ab, uint Anz, [MarshalAs(UnmanagedType.LPArray)] int[] Buf);
