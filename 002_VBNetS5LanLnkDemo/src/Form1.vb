@@ -241,13 +241,13 @@ Public Class Form1
     Private Function GetAddrName(ByVal DataType As Integer) As String
         If m_DataArea = "D" Then
             If DataType <= 1 Then
-                Return String.Format("DB {0} D{1:C}", m_uDBNo, (0 = DataType))
+                Return String.Format("DB {0} D{1:C}", m_uDBNo, If(0 = DataType, "B", "W"))
             End If
             Return String.Format("DB {0} DD", m_uDBNo)
         End If
         If m_DataArea = "X" Then
             If DataType <= 1 Then
-                Return String.Format("DX {0} D{1:C}", m_uDBNo, (0 = DataType))
+                Return String.Format("DX {0} D{1:C}", m_uDBNo, If(0 = DataType, "B", "W"))
             End If
             Return String.Format("DX {0} DD", m_uDBNo)
         End If
@@ -258,7 +258,7 @@ Public Class Form1
             Return "Z "
         End If
         If DataType <= 1 Then
-            Return String.Format("{0}{1}", m_DataArea, ((0 = DataType)))
+            Return String.Format("{0}{1}", m_DataArea, (If(0 = DataType, "B", "W")))
         Else
             Return String.Format("{0}D", m_DataArea)
         End If
