@@ -94,7 +94,7 @@ namespace S5LanLnk
         [DllImport("s5lanlnk.dll")]
         private extern static int S5LanRdB(int Ref, uint Typ, uint DBNr, uint AbWort, uint WortAnz, [MarshalAs(UnmanagedType.LPArray)] byte[] Buf);
         [DllImport("s5lanlnk.dll")]
-        private extern static int S5LanRdB(int Ref, uint Typ, uint DBNr, uint AbWort, uint WortAnz, [MarshalAs(UnmanagedType.LPArray)] char[] Buf);
+        private extern static int S5LanRdB(int Ref, uint Typ, uint DBNr, uint AbWort, uint WortAnz, [MarshalAs(UnmanagedType.LPArray), In, Out] char[] Buf);
         [DllImport("s5lanlnk.dll")]
         private extern static unsafe int S5LanRdB(int Ref, uint Typ, uint DBNr, uint Ab, uint Anz, void* Buf);
         public int Rd(char DataArea, uint DBNo, uint Start, uint Cnt, byte[] Buf)

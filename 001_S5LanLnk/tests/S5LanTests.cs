@@ -36,6 +36,10 @@ namespace S5LanLnk.Tests
             Assert.Equal(0, Plc.Wr(S5Lan.DA.Merker, 0, 10, 4, new byte[] { 1, 0x41, 0x80, 255 }));
             Assert.Equal(0, Plc.Rd(S5Lan.DA.Merker, 0, 10, 4, Buf));
             Assert.Equal(new byte[] { 1, 0x41, 0x80, 255 }, Buf);
+            char[] Chars = new char[3];
+            Assert.Equal(0, Plc.Wr(S5Lan.DA.Merker, 0, 20, 3, "Hi!".ToCharArray()));
+            Assert.Equal(0, Plc.Rd(S5Lan.DA.Merker, 0, 20, 3, Chars));
+            Assert.Equal("Hi!", new string(Chars));
             Plc.Close();
         }
 
