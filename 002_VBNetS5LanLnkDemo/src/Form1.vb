@@ -79,17 +79,18 @@ Public Class Form1
 
 
     Private Sub btnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen.Click
+        Dim uPort As UInt32
 
         If IPAddress.Text.Length = 0 Then
             MessageBox.Show("Bitte IP-Adresse eingeben. / Please enter ip address.", Me.Text)
             Exit Sub
         End If
-        If Port.Text.Length = 0 Then
+        If Not UInt32.TryParse(Port.Text, uPort) Then
             MessageBox.Show("Bitte Port eingeben. / Please enter port.", Me.Text)
             Exit Sub
         End If
         ' Open with "default" timeout.
-        m_Err = Plc.Open(IPAddress.Text, UInt32.Parse(Port.Text), 10000, 10000, 10000)
+        m_Err = Plc.Open(IPAddress.Text, uPort, 10000, 10000, 10000)
         ' The status is shown whether or not Open succeeded. Only a zero result unlocks the read
         ' controls.
         ShowStatus()
@@ -182,9 +183,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Reads the input fields into the m_ members and returns False if a required field is empty.
-    ''' UInt32.Parse throws on text that is not a non-negative number. With bGet False, this always
-    ''' returns False.
+    ''' Reads the input fields into the m_ members and returns False if a required field is empty or
+    ''' not a non-negative number. With bGet False, this always returns False.
     ''' </summary>
     Private Function UpdateData(ByVal bGet As Boolean) As Boolean
 
@@ -192,24 +192,21 @@ Public Class Form1
             m_DataArea = m_DataAreas(cbDataArea.SelectedIndex)
             ' Only DB and DX reads need a block number. All other areas send 0.
             If m_DataArea = "X"c OrElse m_DataArea = "D"c Then
-                If DBNr.Text.Length = 0 Then
+                If Not UInt32.TryParse(DBNr.Text, m_uDBNo) Then
                     MessageBox.Show("Bitte DB-Nummer eingeben. / Please enter number of DB.", Me.Text)
                     Return False
                 End If
-                m_uDBNo = UInt32.Parse(DBNr.Text)
             Else
                 m_uDBNo = 0
             End If
-            If Count.Text.Length = 0 Then
+            If Not UInt32.TryParse(Count.Text, m_uCount) Then
                 MessageBox.Show("Bitte Anzahl eingeben. / Please enter a value for count.", Me.Text)
                 Return False
             End If
-            m_uCount = UInt32.Parse(Count.Text)
-            If Start.Text.Length = 0 Then
+            If Not UInt32.TryParse(Start.Text, m_uStartAt) Then
                 MessageBox.Show("Bitte Start eingeben. / Please enter a value for start.", Me.Text)
                 Return False
             End If
-            m_uStartAt = UInt32.Parse(Start.Text)
             Return True
         End If
         Return False
@@ -466,9 +463,7 @@ LEndfunc:
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        ' This name is resolved against the current directory, unlike the path given to
-        ' helpProvider.
-        Help.ShowHelp(Me, "s5lanlnk.chm")
+        Help.ShowHelp(Me, helpProvider.HelpNamespace)
     End Sub
 
     ''' <summary>
