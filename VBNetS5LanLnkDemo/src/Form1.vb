@@ -46,8 +46,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' One connection object serves the whole form. ShowStatus maps -21 to "Open was called
-    ''' already".
+    ''' One connection object serves the whole form. ShowStatus maps E_ALREADY_OPENED to "Open was
+    ''' called already".
     ''' </summary>
     Private Plc As New S5LanLnk.S5Lan
 
@@ -108,43 +108,43 @@ Public Class Form1
 
         Select Case m_Err
 
-            Case 0
+            Case S5Lan.Result.E_NOERR
                 strStatus = "Aktion erfolgreich. / Action was successfull!"
 
-            Case 2
+            Case S5Lan.Result.E_NODATA
                 strStatus = "Datenbereich oder DB nicht vorhanden. / Data area DB does not exist!"
 
-            Case 3
+            Case S5Lan.Result.E_DATASIZE
                 strStatus = "Datenbereich in der SPS zu klein. / Data area in PLC too small!"
 
-            Case 6
+            Case S5Lan.Result.E_BADREQFORMAT
                 strStatus = "Falsches Datenformat im Requestblock. / Bad data formart in request block!"
 
-            Case 7
+            Case S5Lan.Result.E_NO_FREE_DATABUF
                 strStatus = "Datenpuffer im S5-LAN zu klein! / Data buffer in S5-LAN too small!"
 
-            Case 9
+            Case S5Lan.Result.E_COMMU_ERR
                 strStatus = "Zeitüberlauf zwischen SPS und S5-LAN-Modul! / Timeout between S5-LAN module and PLC!"
 
-            Case 10
+            Case S5Lan.Result.E_CONNECT_ERR
                 strStatus = "Datenfehler auf Netzwerk, S5-LAN hat zu wenig Daten erhalten! / Data error on network S5-LAN didn't receive all data!"
 
-            Case -1
+            Case S5Lan.Result.E_TIMEOUT
                 strStatus = "Zeitüberlauf! / Timeout!"
 
-            Case -7
-                ' Only -7 carries a socket error number, which is fetched from the library at the
-                ' time the message is built.
+            Case S5Lan.Result.E_SOCKERR
+                ' Only E_SOCKERR carries a socket error number, which is fetched from the library at
+                ' the time the message is built.
                 Dim Err1 As Int32 = Plc.GetSockErr()
                 strStatus = String.Format("Socketfehler Nr: {0:D} aufgetreten. / Socket error no:{1:D} occurred!", Err1, Err1)
 
-            Case -10
+            Case S5Lan.Result.E_TYPE_NOTSUPPORTED
                 strStatus = "Datentyp oder Format wird nicht unterstützt! / Data type or data format not supported!"
 
-            Case -20
+            Case S5Lan.Result.E_PC_BUFSIZE
                 strStatus = "Das übergebene Array hat zuwenig Elemente. / The Array you passed is to small."
 
-            Case -21
+            Case S5Lan.Result.E_ALREADY_OPENED
                 strStatus = "Die Open-Funktion wurde bereits aufgerufen. / The Open was called already."
 
             Case Else
