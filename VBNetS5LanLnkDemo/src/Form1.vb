@@ -255,7 +255,7 @@ Public Class Form1
             Return "Z "
         End If
         If DataType <= 1 Then
-            Return String.Format("{0}{1}", m_DataArea, (If(0 = DataType, "B", "W")))
+            Return String.Format("{0}{1}", m_DataArea, If(0 = DataType, "B", "W"))
         Else
             Return String.Format("{0}D", m_DataArea)
         End If
@@ -283,7 +283,7 @@ Public Class Form1
             ' A count of 0 leaves the list empty.
             Do While i < CInt(m_uCount)
                 Dim sAdr As String
-                sAdr = String.Format("{0}", (m_uStartAt + i))
+                sAdr = String.Format("{0}", m_uStartAt + i)
                 Dim anItem As ListViewItem
                 anItem = listData.Items.Add(sName + sAdr)
                 anItem.SubItems.Add(String.Format("{0:D}", m_ByteBuf(i)))
@@ -298,7 +298,7 @@ Public Class Form1
                     sChar = " "
                 End If
                 anItem.SubItems.Add(sChar)
-                i = (i + 1)
+                i = i + 1
             Loop
         Else
             If 1 = DataType Then
@@ -314,7 +314,7 @@ Public Class Form1
                 i = 0
                 Do While i < CInt(m_uCount)
                     Dim sAdr2 As String
-                    sAdr2 = String.Format("{0}", (m_uStartAt + i * faddresssteps))
+                    sAdr2 = String.Format("{0}", m_uStartAt + i * faddresssteps)
                     Dim anItem2 As ListViewItem
                     anItem2 = listData.Items.Add(sName + sAdr2)
                     anItem2.SubItems.Add(String.Format("{0:D}", m_WordBuf(i)))
@@ -331,12 +331,12 @@ Public Class Form1
                         sChar2 = " "
                     End If
                     If cright <> Convert.ToChar(0) Then
-                        sChar2 = (sChar2 + String.Format("'{0:C}'", cright))
+                        sChar2 = sChar2 + String.Format("'{0:C}'", cright)
                     Else
-                        sChar2 = (sChar2 + " ")
+                        sChar2 = sChar2 + " "
                     End If
                     anItem2.SubItems.Add(sChar2)
-                    i = (i + 1)
+                    i = i + 1
                 Loop
             Else
                 If 2 = DataType Then
@@ -354,14 +354,14 @@ Public Class Form1
                     i = 0
                     Do While i < CInt(m_uCount)
                         Dim sAdr3 As String
-                        sAdr3 = String.Format("{0}", (m_uStartAt + i * faddresssteps))
+                        sAdr3 = String.Format("{0}", m_uStartAt + i * faddresssteps)
                         '// First make a string from the address;
                         Dim anItem3 As ListViewItem
                         anItem3 = listData.Items.Add(sName + sAdr3)
                         ' Reals fill only the decimal column, with the "F" format. The hex and
                         ' ASCII columns stay empty.
                         anItem3.SubItems.Add(String.Format("{0:F}", m_DoubleBuf(i)))
-                        i = (i + 1)
+                        i = i + 1
                     Loop
                 Else
                     If 3 = DataType Then
@@ -378,7 +378,7 @@ Public Class Form1
                         i = 0
                         Do While i < CInt(m_uCount)
                             Dim sAdr4 As String
-                            sAdr4 = String.Format("{0}", (m_uStartAt + i * faddresssteps))
+                            sAdr4 = String.Format("{0}", m_uStartAt + i * faddresssteps)
                             '// First make a string from the address;
                             Dim anItem4 As ListViewItem
                             anItem4 = listData.Items.Add(sName + sAdr4)
@@ -401,22 +401,22 @@ Public Class Form1
                                 sChar4 = " "
                             End If
                             If cleft_left <> Convert.ToChar(0) Then
-                                sChar4 = (sChar4 + String.Format("'{0:C}'", cleft_left))
+                                sChar4 = sChar4 + String.Format("'{0:C}'", cleft_left)
                             Else
-                                sChar4 = (sChar4 + " ")
+                                sChar4 = sChar4 + " "
                             End If
                             If cright_right <> Convert.ToChar(0) Then
-                                sChar4 = (sChar4 + String.Format("'{0:C}'", cright_right))
+                                sChar4 = sChar4 + String.Format("'{0:C}'", cright_right)
                             Else
-                                sChar4 = (sChar4 + " ")
+                                sChar4 = sChar4 + " "
                             End If
                             If cright <> Convert.ToChar(0) Then
-                                sChar4 = (sChar4 + String.Format("'{0:C}'", cright))
+                                sChar4 = sChar4 + String.Format("'{0:C}'", cright)
                             Else
-                                sChar4 = (sChar4 + " ")
+                                sChar4 = sChar4 + " "
                             End If
                             anItem4.SubItems.Add(sChar4)
-                            i = (i + 1)
+                            i = i + 1
                         Loop
                     End If
                 End If
